@@ -113,4 +113,28 @@ Partial Public Class Ball
         'draw the ball
         DrawBall(g, False)
     End Sub
+
+    ''' <summary>
+    ''' Draws the moving ball at lX, lY, or, when Winning, the large winning ball at lCenterX,
+    ''' lCenterY; rRect keeps the bounds drawn.
+    ''' </summary>
+    Public Sub DrawBall(ByVal g As Graphics, ByVal Winning As Boolean)
+        If Winning Then
+            rRect = PaintBall(g, cColor, sNumber, New Rectangle(lCenterX, lCenterY, lWinningSize, lWinningSize), lWinningFontSize)
+        Else
+            rRect = PaintBall(g, cColor, sNumber, New Rectangle(lX, lY, lSize, lSize), lFontSize)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Fills a circle in BallColor and centres Text on it in Arial, as the caller board writes.
+    ''' </summary>
+    Friend Shared Function PaintBall(ByVal g As Graphics, ByVal BallColor As Color, ByVal Text As String, ByVal r As Rectangle, ByVal FontSize As Integer) As Rectangle
+        Using oBrush As New SolidBrush(BallColor), oFont As New Font("Arial", FontSize, FontStyle.Bold)
+            Dim textsize As SizeF = g.MeasureString(Text, oFont)
+            g.FillEllipse(oBrush, r)
+            g.DrawString(Text, oFont, Brushes.Black, CSng(r.Left + (r.Width - textsize.Width) / 2), CSng(r.Top + (r.Height - textsize.Height) / 2))
+        End Using
+        Return r
+    End Function
 End Class

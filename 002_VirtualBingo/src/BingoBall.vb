@@ -115,4 +115,16 @@ Partial Public Class BingoBall
         DrawBall(g, False)
     End Sub
 
+    ''' <summary>
+    ''' Draws the moving ball at lX, lY, or, when Winning, the large winning ball at lCenterX,
+    ''' lCenterY; rRect keeps the bounds drawn.
+    ''' </summary>
+    Public Sub DrawBall(ByVal g As Graphics, ByVal Winning As Boolean)
+        If Winning Then
+            rRect = Ball.PaintBall(g, cColor, sNumber, New Rectangle(lCenterX, lCenterY, lWinningSize, lWinningSize), lWinningFontSize)
+        Else
+            rRect = Ball.PaintBall(g, cColor, sNumber, New Rectangle(lX, lY, lSize, lSize), lFontSize)
+        End If
+    End Sub
+
 End Class

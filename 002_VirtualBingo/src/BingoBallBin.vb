@@ -34,6 +34,7 @@ Public Class BingoBallBin
 #Region " Events "
 
     Public Event DrawingComplete(ByRef WinningNumber As Integer, ByRef LastBall As Boolean)
+    Public Event NoNumbers()
 
 #End Region
 

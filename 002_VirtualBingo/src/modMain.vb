@@ -112,7 +112,8 @@ Module modMain
         sKey = cActivationKey
 
         rKey = Registry.LocalMachine.OpenSubKey(sKey, True)
-        If rKey Is Nothing Then
+        'The activation check may already have created the key, so its settings decide
+        If rKey Is Nothing OrElse rKey.GetValue("P1") Is Nothing Then
             rKey = Registry.LocalMachine.CreateSubKey(sKey)
             rKey.SetValue("P1", HashPassword("NoneSet"))
             rKey.SetValue("P2", 1)
