@@ -1,0 +1,156 @@
+Imports System.Linq
+Imports Microsoft.Win32
+
+Public Class MainWindowTests
+
+    ''' <summary>
+    ''' Runs modMain.Main as the program starts, doing Steps once the main window has shown.
+    ''' </summary>
+    Private Function RunMain(ByVal Steps As Action(Of frmMain), ByVal Answer As Func(Of Form, DialogResult)) As Dialogs
+        Dim oDialogs As New Dialogs(Answer)
+        Using tmrSteps As New Timer With {.Interval = 20}
+            AddHandler tmrSteps.Tick, Sub()
+                                          If modMain.frmMain IsNot Nothing Then
+                                              tmrSteps.Stop()
+                                              AddHandler modMain.frmMain.Shown, Sub(frm, e) CType(frm, frmMain).BeginInvoke(Steps, frm)
+                                          End If
+                                      End Sub
+            tmrSteps.Start()
+            modMain.Main()
+        End Using
+        oDialogs.Dispose()
+        Return oDialogs
+    End Function
+
+    <Fact>
+    Public Sub StartWritesDefaultsShowsMenuToolbarAndAbout()
+        FreshStart()
+        Registry.LocalMachine.DeleteSubKeyTree(cKey, False)
+        Dim bPopup, bMenu, bToolbar As Boolean
+        Dim oDialogs As Dialogs = RunMain(Sub(frm)
+                                              bMenu = frm.Menu Is frm.mnuMainMenu And frm.mnuFile.Visible
+                                              bToolbar = frm.stb.Visible And frm.tDraw.Enabled
+                                              frm.miExit.PerformClick()
+                                          End Sub,
+                                          Function(f)
+                                              If TypeOf f Is frmAbout Then bPopup = CType(f, frmAbout).lblPopup.Visible
+                                              Return DialogResult.OK
+                                          End Function)
+        Assert.Equal({"About..."}, oDialogs.Captions)
+        Assert.True(bPopup And bMenu And bToolbar)
+        Dim rKey As RegistryKey = Registry.LocalMachine.OpenSubKey(cKey)
+        Assert.Equal("NOTACTIVATED", rKey.GetValue("ActivationCode"))
+        Assert.Equal(HashPassword("NoneSet"), rKey.GetValue("P1"))
+        Assert.Equal(1800, CInt(rKey.GetValue("P3")))
+        Assert.Equal(5, CInt(rKey.GetValue("P21")))
+    End Sub
+
+    <Fact>
+    Public Sub ExitClosesTheWindowAndSavesTheGameType()
+        FreshStart()
+        Dim oMain As frmMain = Nothing
+        RunMain(Sub(frm)
+                    oMain = frm
+                    frm.miTypeBingo.PerformClick()
+                    ClickTool(frm.stb, frm.tExit.Text)
+                End Sub,
+                Function(f) DialogResult.Yes)
+        Assert.True(oMain.IsDisposed)
+        Assert.Equal(1, CInt(Registry.LocalMachine.OpenSubKey(cKey).GetValue("P10")))
+    End Sub
+
+    <Fact>
+    Public Sub NewGameAsksFirstAndRebuildsTheBin()
+        FreshStart()
+        bConfirmNewGame = True
+        Using frm As frmMain = OpenMain()
+            Dim oBin As Control = frm.pnlMain.Controls(0)
+            Dim iGames As Integer = iGameNumber
+            Using oDialogs As New Dialogs(DialogResult.No)
+                ClickTool(frm.stb, frm.tNewGame.Text)
+                Assert.Equal({"Confirm New Game"}, oDialogs.Captions)
+            End Using
+            Assert.Same(oBin, frm.pnlMain.Controls(0))
+            Using New Dialogs(DialogResult.Yes)
+                frm.miNewGame.PerformClick()
+            End Using
+            Assert.NotSame(oBin, frm.pnlMain.Controls(0))
+            Assert.Equal(iGames + 1, iGameNumber)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GameTypeChangeIsConfirmedOrTheChecksGoBack()
+        FreshStart()
+        bConfirmNewGame = True
+        Using frm As frmMain = OpenMain()
+            Using New Dialogs(DialogResult.No)
+                ClickTool(frm.stb, frm.chkBingo.Text)
+            End Using
+            Assert.Equal(0, iGameType)
+            Assert.True(frm.chkSingleNumberDrawing.Checked And frm.miTypeRandomNumber.Checked)
+            Assert.False(frm.chkBingo.Checked Or frm.miTypeBingo.Checked)
+            Using New Dialogs(DialogResult.Yes)
+                ClickTool(frm.stb, frm.chkBingo.Text)
+            End Using
+            Assert.Equal(1, iGameType)
+            Assert.True(frm.chkBingo.Checked And frm.miTypeBingo.Checked And frm.pnlCallerBoard.Visible)
+            Assert.False(frm.chkSingleNumberDrawing.Checked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AutoDrawCountsDownDrawsAgainAndStopsOnAnotherCommand()
+        FreshStart()
+        bAutoDraw = True
+        lAutoDrawDelay = 1
+        Using oDialogs As New Dialogs(DialogResult.OK), frm As frmMain = OpenMain()
+            Dim iLines As Integer = LogLines().Length
+            Draw(Sub() ClickTool(frm.stb, frm.tDraw.Text))
+            Assert.True(frm.ppAutoDraw.Visible)
+            WaitFor(Function() LogLines().Length = iLines + 2)
+            ClickTool(frm.stb, frm.tNewGame.Text)
+            Assert.False(frm.ppAutoDraw.Visible)
+            Pause(1500)
+            Assert.Equal(iLines + 2, LogLines().Length)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ViewTogglesMenuToolbarFullScreenAndTitleBar()
+        FreshStart()
+        Using frm As frmMain = OpenMain()
+            frm.miViewMenu.PerformClick()
+            Assert.False(frm.mnuFile.Visible Or frm.miViewMenu.Checked)
+            frm.miViewMenu.PerformClick()
+            Assert.True(frm.mnuHelp.Visible And frm.miViewMenu.Checked)
+            frm.miViewToolbar.PerformClick()
+            Assert.False(frm.stb.Visible Or frm.miViewToolbar.Checked)
+            frm.miViewToolbar.PerformClick()
+            Assert.True(frm.stb.Visible)
+            frm.miFullScreen.PerformClick()
+            Assert.False(frm.stb.Visible Or frm.mnuFile.Visible)
+            frm.miFullScreen.PerformClick()
+            Assert.True(frm.stb.Visible And frm.mnuFile.Visible)
+            frm.miTitleBar.PerformClick()
+            Assert.Equal(FormBorderStyle.FixedSingle, frm.FormBorderStyle)
+            Assert.True(frm.miTitleBar.Checked)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Mono 6.6 and later cannot hand a file to the desktop's viewer (Process.Start of a file that
+    ''' is not a program fails), so there the program says that it cannot open the guide.
+    ''' </summary>
+    <Fact>
+    Public Sub UsersGuideOpensThePdfBesideTheProgramOrSaysItCannot()
+        FreshStart()
+        Dim sLog As String = Viewer()
+        Using frm As frmMain = OpenMain(), oDialogs As New Dialogs(DialogResult.OK)
+            ClickTool(frm.stb, frm.tUsersGuide.Text)
+            Pause(300)
+            Assert.True(IO.File.Exists(Application.StartupPath & "/VirtualBingo_UserGuide.pdf"))
+            Assert.True(oDialogs.Captions.Count = 1 Or IO.File.ReadAllText(sLog).Contains("VirtualBingo_UserGuide.pdf"))
+        End Using
+    End Sub
+End Class
