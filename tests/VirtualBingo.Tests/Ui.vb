@@ -13,14 +13,15 @@ Friend Module Ui
 
     ''' <summary>
     ''' Removes the registry key and empties the exclusion list, then loads as modMain.Main does;
-    ''' draws are made short.
+    ''' with ShortDraws, draws take a moment and new games are not confirmed.
     ''' </summary>
-    Public Sub FreshStart()
+    Public Sub FreshStart(Optional ByVal ShortDraws As Boolean = True)
         Registry.LocalMachine.DeleteSubKeyTree(cKey, False)
         File.WriteAllText(cDataPath & "Exclusions.txt", "")
         aExclusionList.Clear()
         CheckActivation()
         Assert.True(LoadSettings())
+        If Not ShortDraws Then Return
         lDrawingTime = 1
         lBingoDrawingTime = 0
         bConfirmNewGame = False
