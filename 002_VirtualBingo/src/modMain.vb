@@ -112,7 +112,7 @@ Module modMain
         sKey = cActivationKey
 
         rKey = Registry.LocalMachine.OpenSubKey(sKey, True)
-        'The activation check may already have created the key, so its settings decide
+        'CheckActivation may have created the key already, so a key without P1 gets the defaults too
         If rKey Is Nothing OrElse rKey.GetValue("P1") Is Nothing Then
             rKey = Registry.LocalMachine.CreateSubKey(sKey)
             rKey.SetValue("P1", HashPassword("NoneSet"))
