@@ -18,6 +18,7 @@ Namespace SmartUI
 
         Protected Sub New(ByVal Item As ToolStripItem, ByVal Text As String)
             Me.Item = Item
+            Item.Tag = Me
             Item.Text = Text
             AddHandler Item.Click, AddressOf ItemClick
         End Sub
@@ -146,9 +147,8 @@ Namespace SmartUI.Controls.MenuBar
         Protected Overrides Sub ItemClick(ByVal sender As Object, ByVal e As EventArgs)
             If Grouped Then
                 For Each oSibling As ToolStripItem In Item.Owner.Items
-                    If TypeOf oSibling Is ToolStripMenuItem And Not oSibling Is Item Then
-                        CType(oSibling, ToolStripMenuItem).Checked = False
-                    End If
+                    Dim oCheck As CheckMenuItem = TryCast(oSibling.Tag, CheckMenuItem)
+                    If oCheck IsNot Nothing AndAlso oCheck.Grouped AndAlso oCheck IsNot Me Then oCheck.Checked = False
                 Next
                 Checked = True
             End If
