@@ -94,14 +94,6 @@ Friend Module Ui
         Return sViewerLog
     End Function
 
-    ''' <summary>
-    ''' The viewer runs apart from the program, so its log is read once it has written.
-    ''' </summary>
-    Public Function Opened(ByVal Log As String) As String
-        WaitFor(Function() File.ReadAllText(Log).Length > 0, 10)
-        Return File.ReadAllText(Log).Trim()
-    End Function
-
     Public Sub ClickLink(ByVal Link As LinkLabel)
         GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
             .Invoke(Link, New Object() {New LinkLabelLinkClickedEventArgs(Link.Links(0))})
