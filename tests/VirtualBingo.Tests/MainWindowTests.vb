@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Linq
 Imports Microsoft.Win32
 
@@ -140,17 +141,33 @@ Public Class MainWindowTests
 
     ''' <summary>
     ''' Mono 6.6 and later cannot hand a file to the desktop's viewer (Process.Start of a file that
-    ''' is not a program fails), so there the program says that it cannot open the guide.
+    ''' is not a program fails), so there the guide brings the program's "unable" message; a script
+    ''' put in the guide's place writes down the path it was started as.
     ''' </summary>
     <Fact>
-    Public Sub UsersGuideOpensThePdfBesideTheProgramOrSaysItCannot()
+    Public Sub UsersGuideStartsThePdfBesideTheProgramOrSaysItCannot()
         FreshStart()
-        Dim sLog As String = Viewer()
-        Using frm As frmMain = OpenMain(), oDialogs As New Dialogs(DialogResult.OK)
+        Dim sGuide As String = Path.Combine(Application.StartupPath, "VirtualBingo_UserGuide.pdf")
+        Dim sStarted As String = Path.GetTempFileName()
+        Dim aMessages As New List(Of String)
+        Using frm As frmMain = OpenMain(), oDialogs As New Dialogs(Function(f)
+                                                                      aMessages.Add(Dialogs.Message(f))
+                                                                      Return DialogResult.OK
+                                                                  End Function)
             ClickTool(frm.stb, frm.tUsersGuide.Text)
-            Pause(300)
-            Assert.True(IO.File.Exists(Application.StartupPath & "/VirtualBingo_UserGuide.pdf"))
-            Assert.True(oDialogs.Captions.Count = 1 Or IO.File.ReadAllText(sLog).Contains("VirtualBingo_UserGuide.pdf"))
+            Assert.StartsWith("Sorry, we are unable to open the User's Guide.", aMessages.Single())
+            File.Move(sGuide, sGuide & ".bak")
+            Try
+                File.WriteAllText(sGuide, "#!/bin/sh" & vbLf & "echo ""$0"" > " & sStarted & vbLf)
+                Process.Start("chmod", "+x " & sGuide).WaitForExit()
+                ClickTool(frm.stb, frm.tUsersGuide.Text)
+                WaitFor(Function() File.ReadAllText(sStarted) <> "")
+            Finally
+                File.Delete(sGuide)
+                File.Move(sGuide & ".bak", sGuide)
+            End Try
+            Assert.Equal(sGuide, File.ReadAllText(sStarted).Trim())
+            Assert.Single(aMessages)
         End Using
     End Sub
 End Class

@@ -6,7 +6,7 @@ Imports Microsoft.Win32
 
 ''' <summary>
 ''' What the tests share: a first start of the program's settings, a message pump, clicks on the
-''' toolbar, the draw log, and a desktop viewer that only writes down what it was handed.
+''' toolbar, the draw log and links, and the dialogs that the program opens.
 ''' </summary>
 Friend Module Ui
     Public Const cKey As String = "Software\WELMETIA\VirtualBingo"
@@ -76,24 +76,6 @@ Friend Module Ui
         Return CInt(LogLines().Last().Split(":"c).Last())
     End Function
 
-    Private sViewerLog As String
-
-    ''' <summary>
-    ''' Puts an xdg-open first on the PATH that writes what it opens to the file returned.
-    ''' </summary>
-    Public Function Viewer() As String
-        If sViewerLog Is Nothing Then
-            Dim sDir As String = Path.Combine(Path.GetTempPath(), "viewer" & Process.GetCurrentProcess().Id)
-            Directory.CreateDirectory(sDir)
-            sViewerLog = Path.Combine(sDir, "opened.txt")
-            File.WriteAllText(Path.Combine(sDir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> " & sViewerLog & vbLf)
-            Process.Start("chmod", "+x " & Path.Combine(sDir, "xdg-open")).WaitForExit()
-            Environment.SetEnvironmentVariable("PATH", sDir & ":" & Environment.GetEnvironmentVariable("PATH"))
-        End If
-        File.WriteAllText(sViewerLog, "")
-        Return sViewerLog
-    End Function
-
     Public Sub ClickLink(ByVal Link As LinkLabel)
         GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
             .Invoke(Link, New Object() {New LinkLabelLinkClickedEventArgs(Link.Links(0))})
@@ -127,6 +109,13 @@ Friend Class Dialogs
     Public Shared Function Typed(ByVal f As Form, ByVal Text As String) As DialogResult
         f.Controls.OfType(Of TextBox)().First().Text = Text
         Return DialogResult.OK
+    End Function
+
+    ''' <summary>
+    ''' The text of a message box, which Mono's MessageBoxForm keeps in its field msgbox_text.
+    ''' </summary>
+    Public Shared Function Message(ByVal f As Form) As String
+        Return CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
     End Function
 
     Private Sub tmrWatch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrWatch.Tick
