@@ -51,15 +51,22 @@ Public Class ActivationTests
     End Sub
 
     ''' <summary>
-    ''' Mono 6.6 and later cannot hand a link to the browser, so there both links say they cannot.
+    ''' Mono 6.6 and later cannot hand a link to the browser, so there each link shows its own
+    ''' message that it cannot.
     ''' </summary>
     <Fact>
-    Public Sub WebLinksStartTheBrowserOrSayTheyCannot()
-        Using frm As New Activation.frmActivate, oAbout As New frmAbout, oDialogs As New Dialogs(DialogResult.OK)
+    Public Sub WebLinksSayTheyCannotStartTheBrowser()
+        Dim aMessages As New List(Of String)
+        Using frm As New Activation.frmActivate, oAbout As New frmAbout,
+              oDialogs As New Dialogs(Function(f)
+                                          aMessages.Add(Dialogs.Message(f))
+                                          Return DialogResult.OK
+                                      End Function)
             ClickLink(frm.LinkLabel1)
             ClickLink(oAbout.LinkLabel1)
-            Assert.True(oDialogs.Captions.Count = 2 Or frm.LinkLabel1.Links(0).Visited)
         End Using
+        Assert.Equal({"Unable to start your web browser. Please active the software manually.",
+                      "Unable to start your default web browser.  Please visit our site manually."}, aMessages)
     End Sub
 
     <Fact>
