@@ -114,6 +114,7 @@ Public Class DrawTests
         lDrawingTime = 3
         Using oDialogs As New Dialogs(DialogResult.OK), frm As frmMain = OpenMain()
             Draw(Sub() frm.miDrawNext.PerformClick())
+            Assert.True(frm.tDraw.Enabled And frm.miDrawNext.Enabled)
         End Using
     End Sub
 

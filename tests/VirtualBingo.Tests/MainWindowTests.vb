@@ -109,7 +109,16 @@ Public Class MainWindowTests
             Dim iLines As Integer = LogLines().Length
             Draw(Sub() ClickTool(frm.stb, frm.tDraw.Text))
             Assert.True(frm.ppAutoDraw.Visible)
-            WaitFor(Function() LogLines().Length = iLines + 2)
+            Dim aCountdown As New List(Of Integer)
+            WaitFor(Function()
+                        If LogLines().Length = iLines + 2 Then Return True
+                        If frm.ppAutoDraw.Visible AndAlso Not aCountdown.Contains(frm.ppAutoDraw.Value) Then aCountdown.Add(frm.ppAutoDraw.Value)
+                        Return False
+                    End Function)
+            ' The panel rises a tenth a tick; the tenth tick hides it and draws, so the last value seen
+            ' is 90 (80 where a busy machine lets two ticks pass at once).
+            Assert.Equal(aCountdown.OrderBy(Function(v) v), aCountdown)
+            Assert.InRange(aCountdown.Last(), 80, 90)
             ClickTool(frm.stb, frm.tNewGame.Text)
             Assert.False(frm.ppAutoDraw.Visible)
             Pause(1500)
