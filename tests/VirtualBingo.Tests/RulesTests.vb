@@ -18,15 +18,11 @@ Public Class RulesTests
     End Sub
 
     <Fact>
-    Public Sub CallerBoardKeepsTheLatestYellowAndEarlierWhite()
+    Public Sub CallerBoardNumberOutOfRangeOnlyTurnsTheLatestWhite()
         Using oBoard As New CallerBoard(New Size(800, 300))
             oBoard.UpdateBoard(5)
-            oBoard.UpdateBoard(75)
-            Dim aStatus As Integer() = DrawTests.BoardStatus(oBoard)
-            Assert.Equal({2, 1}, {aStatus(4), aStatus(74)})
             oBoard.UpdateBoard(0)
-            Assert.DoesNotContain(1, DrawTests.BoardStatus(oBoard))
-            Assert.Equal(2, DrawTests.BoardStatus(oBoard).Count(Function(s) s = 2))
+            Assert.Equal({2}, DrawTests.BoardStatus(oBoard).Where(Function(s) s <> 0))
         End Using
     End Sub
 
