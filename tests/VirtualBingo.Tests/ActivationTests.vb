@@ -56,17 +56,12 @@ Public Class ActivationTests
     ''' </summary>
     <Fact>
     Public Sub WebLinksSayTheyCannotStartTheBrowser()
-        Dim aMessages As New List(Of String)
-        Using frm As New Activation.frmActivate, oAbout As New frmAbout,
-              oDialogs As New Dialogs(Function(f)
-                                          aMessages.Add(Dialogs.Message(f))
-                                          Return DialogResult.OK
-                                      End Function)
+        Using frm As New Activation.frmActivate, oAbout As New frmAbout, oDialogs As New Dialogs(DialogResult.OK)
             ClickLink(frm.LinkLabel1)
             ClickLink(oAbout.LinkLabel1)
+            Assert.Equal({"Unable to start your web browser. Please active the software manually.",
+                          "Unable to start your default web browser.  Please visit our site manually."}, oDialogs.Messages)
         End Using
-        Assert.Equal({"Unable to start your web browser. Please active the software manually.",
-                      "Unable to start your default web browser.  Please visit our site manually."}, aMessages)
     End Sub
 
     <Fact>

@@ -158,13 +158,9 @@ Public Class MainWindowTests
         FreshStart()
         Dim sGuide As String = Path.Combine(Application.StartupPath, "VirtualBingo_UserGuide.pdf")
         Dim sStarted As String = Path.GetTempFileName()
-        Dim aMessages As New List(Of String)
-        Using frm As frmMain = OpenMain(), oDialogs As New Dialogs(Function(f)
-                                                                      aMessages.Add(Dialogs.Message(f))
-                                                                      Return DialogResult.OK
-                                                                  End Function)
+        Using frm As frmMain = OpenMain(), oDialogs As New Dialogs(DialogResult.OK)
             ClickTool(frm.stb, frm.tUsersGuide.Text)
-            Assert.StartsWith("Sorry, we are unable to open the User's Guide.", aMessages.Single())
+            Assert.StartsWith("Sorry, we are unable to open the User's Guide.", oDialogs.Messages.Single())
             File.Move(sGuide, sGuide & ".bak")
             Try
                 File.WriteAllText(sGuide, "#!/bin/sh" & vbLf & "echo ""$0"" > " & sStarted & vbLf)
@@ -176,7 +172,7 @@ Public Class MainWindowTests
                 File.Move(sGuide & ".bak", sGuide)
             End Try
             Assert.Equal(sGuide, File.ReadAllText(sStarted).Trim())
-            Assert.Single(aMessages)
+            Assert.Single(oDialogs.Messages)
         End Using
     End Sub
 End Class

@@ -84,12 +84,14 @@ End Module
 
 ''' <summary>
 ''' While it lives, each modal dialog that the program opens is handed once to Answer and closed
-''' with the result it returns (None leaves it to close itself); Captions lists them in order.
+''' with the result it returns (None leaves it to close itself); Captions lists them in order,
+''' Messages the texts of the message boxes among them (Mono's MessageBoxForm keeps it in msgbox_text).
 ''' </summary>
 Friend Class Dialogs
     Implements IDisposable
 
     Public ReadOnly Captions As New List(Of String)
+    Public ReadOnly Messages As New List(Of String)
     Private ReadOnly mAnswer As Func(Of Form, DialogResult)
     Private ReadOnly aHandled As New List(Of Form)
     Private WithEvents tmrWatch As New Timer With {.Interval = 50}
@@ -111,18 +113,13 @@ Friend Class Dialogs
         Return DialogResult.OK
     End Function
 
-    ''' <summary>
-    ''' The text of a message box, which Mono's MessageBoxForm keeps in its field msgbox_text.
-    ''' </summary>
-    Public Shared Function Message(ByVal f As Form) As String
-        Return CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
-    End Function
-
     Private Sub tmrWatch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrWatch.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If f.Modal AndAlso f.Visible AndAlso Not aHandled.Contains(f) Then
                 aHandled.Add(f)
                 Captions.Add(f.Text)
+                Dim oText As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                If oText IsNot Nothing Then Messages.Add(CStr(oText.GetValue(f)))
                 Dim iResult As DialogResult = mAnswer(f)
                 If iResult <> DialogResult.None Then f.DialogResult = iResult
             End If
