@@ -111,35 +111,36 @@ Module modMain
 
         sKey = cActivationKey
 
-        rKey = Registry.LocalMachine.OpenSubKey(sKey, True)
-        'CheckActivation may have created the key already, so a key without P1 gets the defaults too
-        If rKey Is Nothing OrElse rKey.GetValue("P1") Is Nothing Then
-            rKey = Registry.LocalMachine.CreateSubKey(sKey)
-            rKey.SetValue("P1", HashPassword("NoneSet"))
-            rKey.SetValue("P2", 1)
-            rKey.SetValue("P3", 1800)
-            rKey.SetValue("P4", 50)
-            rKey.SetValue("P5", 15)
-            rKey.SetValue("P6", 125.0)
-            rKey.SetValue("P7", 28)
-            rKey.SetValue("P8", True)
-            rKey.SetValue("P9", True)
-            rKey.SetValue("P10", 0)
-            rKey.SetValue("P11", 30)
-            rKey.SetValue("P12", 5)
-            rKey.SetValue("P13", 450.0)
-            rKey.SetValue("P14", 124)
-            rKey.SetValue("P15", True)
-            rKey.SetValue("P16", False)
-            rKey.SetValue("P17", False)
-            rKey.SetValue("P18", True)
-            rKey.SetValue("P19", False)
-            rKey.SetValue("P20", False)
-            rKey.SetValue("P21", 5)
-        End If
-
-        'Set application values from the values in the registry
         Try
+            rKey = Registry.LocalMachine.OpenSubKey(sKey, True)
+            'CheckActivation may have created the key already, so a key without P1 gets the defaults too
+            If rKey Is Nothing OrElse rKey.GetValue("P1") Is Nothing Then
+                If rKey IsNot Nothing Then rKey.Close()
+                rKey = Registry.LocalMachine.CreateSubKey(sKey)
+                rKey.SetValue("P1", HashPassword("NoneSet"))
+                rKey.SetValue("P2", 1)
+                rKey.SetValue("P3", 1800)
+                rKey.SetValue("P4", 50)
+                rKey.SetValue("P5", 15)
+                rKey.SetValue("P6", 125.0)
+                rKey.SetValue("P7", 28)
+                rKey.SetValue("P8", True)
+                rKey.SetValue("P9", True)
+                rKey.SetValue("P10", 0)
+                rKey.SetValue("P11", 30)
+                rKey.SetValue("P12", 5)
+                rKey.SetValue("P13", 450.0)
+                rKey.SetValue("P14", 124)
+                rKey.SetValue("P15", True)
+                rKey.SetValue("P16", False)
+                rKey.SetValue("P17", False)
+                rKey.SetValue("P18", True)
+                rKey.SetValue("P19", False)
+                rKey.SetValue("P20", False)
+                rKey.SetValue("P21", 5)
+            End If
+
+            'Set application values from the values in the registry
             sPasswordHash = rKey.GetValue("P1")
             lMinNumber = rKey.GetValue("P2")
             lMaxNumber = rKey.GetValue("P3")
@@ -170,7 +171,7 @@ Module modMain
         Catch ex As Exception
             Return False
         Finally
-            rKey = Nothing
+            If rKey IsNot Nothing Then rKey.Close()
         End Try
     End Function
 
@@ -283,8 +284,6 @@ Module modMain
 
         fKey = cActivationKey
 
-        fname = Registry.LocalMachine.OpenSubKey(fKey, True)
-
         Try
             fname = Registry.LocalMachine.OpenSubKey(fKey, True)
             fname.SetValue("P2", lMinNumber)
@@ -309,7 +308,7 @@ Module modMain
         Catch ex As Exception
             MsgBox("There has been a problem saving your changes to the registry.  Please close the application, restart it, and try again.  If this fails you may need to reinstall the application.", MsgBoxStyle.Critical)
         Finally
-            fname = Nothing
+            If fname IsNot Nothing Then fname.Close()
         End Try
     End Sub
 
@@ -334,7 +333,7 @@ Module modMain
         Catch ex As Exception
             MsgBox("There has been a problem saving your change to the registry.  Please close the application, restart it, and try again.  If this fails you may need to reinstall the application.", MsgBoxStyle.Critical)
         Finally
-            fname = Nothing
+            If fname IsNot Nothing Then fname.Close()
         End Try
     End Sub
 
@@ -350,7 +349,7 @@ Module modMain
             fname.SetValue("P10", iGameType)
         Catch ex As Exception
         Finally
-            fname = Nothing
+            If fname IsNot Nothing Then fname.Close()
         End Try
     End Sub
 

@@ -47,6 +47,23 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub StartShowsTheRegistryErrorWhereTheSettingsCannotBeWritten()
+        FreshStart()
+        ' A file where the WELMETIA key's folder belongs keeps Mono from creating the key, as a
+        ' hive without write rights does; root passes any file mode.
+        Registry.LocalMachine.DeleteSubKeyTree("Software\WELMETIA", False)
+        Dim sBlocked As String = If(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), "/etc/mono/registry") & "/LocalMachine/software/welmetia"
+        File.WriteAllText(sBlocked, "")
+        Try
+            Dim oDialogs As Dialogs = RunMain(Sub(frm) frm.Close(), Function(f) DialogResult.OK)
+            Assert.Equal(1, oDialogs.Messages.Count)
+            Assert.StartsWith("There has been an error reading the registry data", oDialogs.Messages(0))
+        Finally
+            File.Delete(sBlocked)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ExitClosesTheWindowAndSavesTheGameType()
         FreshStart()
         Dim oMain As frmMain = Nothing
