@@ -279,9 +279,9 @@ Public Class frmAdministration
 
         sInput = InputBox("Please enter a number to add:", "Add Excluded Number")
         If IsNumeric(sInput) Then
-            ' This keeps CInt below from overflowing on large input. Integer.MaxValue itself is
-            ' rejected because the test is strict.
-            If sInput < Integer.MaxValue Then
+            ' This keeps CInt below from overflowing on large or very negative input. Integer.MaxValue
+            ' and Integer.MinValue themselves are rejected because the tests are strict.
+            If sInput < Integer.MaxValue And sInput > Integer.MinValue Then
                 ' CInt rounds, so 3.5 becomes 4, does not equal 3.5, and the entry is dropped
                 ' without a message.
                 If CInt(sInput) = CDbl(sInput) Then
