@@ -65,7 +65,7 @@ Public Class BallBin
             ' every side, so 40 by 40 becomes 120 by 120.
             For t As Integer = 0 To aBallsSubset.Count - 1
                 aBallsSubset(t).AdvanceAndDrawBall(g)
-                Invalidate(New Region(Rectangle.Inflate(aBallsSubset(t).Rectangle, aBallsSubset(t).Size, aBallsSubset(t).Size)))
+                Invalidate(Rectangle.Inflate(aBallsSubset(t).Rectangle, aBallsSubset(t).Size, aBallsSubset(t).Size))
             Next
         End If
 

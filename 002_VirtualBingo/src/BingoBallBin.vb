@@ -66,7 +66,7 @@ Public Class BingoBallBin
                 aBalls(i).AdvanceAndDrawBall(g)
 
                 'Invalidate the ball's rectangle.
-                Invalidate(New Region(System.Drawing.Rectangle.Inflate(aBalls(i).Rectangle, aBalls(i).Size, aBalls(i).Size)))
+                Invalidate(System.Drawing.Rectangle.Inflate(aBalls(i).Rectangle, aBalls(i).Size, aBalls(i).Size))
 
             Next i
         End If

@@ -140,6 +140,9 @@ Public Class CallerBoard
             Next i
 
             'Free resources
+            bigfont.Dispose()
+            smallfont.Dispose()
+            boldfont.Dispose()
             bInvalid = False
         End With
 
@@ -175,7 +178,9 @@ Public Class CallerBoard
         y = CType(r.Top + (r.Height / 2) - (textsize.Height / 2), Single)
 
         'Draw the Text.
-        g.DrawString(Text, Font, New SolidBrush(Color), x, y)
+        Using oBrush As New SolidBrush(Color)
+            g.DrawString(Text, Font, oBrush, x, y)
+        End Using
 
         'Add the rectange to the dirty rectange if it has to be repainted.
         If bInvalid Then Invalidate(r)
