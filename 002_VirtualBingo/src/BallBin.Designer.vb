@@ -11,6 +11,9 @@ Partial Class BallBin
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
+            'The timers are not in components, so they are released here with the control
+            tmrRefresh.Dispose()
+            tmrSound.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub

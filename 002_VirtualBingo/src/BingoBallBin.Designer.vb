@@ -7,6 +7,9 @@ Partial Class BingoBallBin
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
+            'The timers are not in components, so they are released here with the control
+            tmrRefresh.Dispose()
+            tmrSound.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub

@@ -109,8 +109,11 @@ Public Class frmMain
             End If
         End If
         Dim GameSize As Drawing.Size
-        ' Drop the old bins and board before rebuilding, so stale event sources are released along
-        ' with the cleared panels.
+        ' Dispose of the old bins and board and drop them before rebuilding, so their handles and
+        ' stale event sources are released along with the cleared panels.
+        If oBB IsNot Nothing Then oBB.Dispose()
+        If oBBB IsNot Nothing Then oBBB.Dispose()
+        If oCallerBoard IsNot Nothing Then oCallerBoard.Dispose()
         oBB = Nothing
         oBBB = Nothing
         oCallerBoard = Nothing
