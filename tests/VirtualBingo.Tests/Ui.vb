@@ -28,15 +28,10 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
-    ''' Shows the main window, closing the About box that it opens while not activated. Once the
-    ''' window is disposed, the refresh timers of every bin it held are stopped: a bingo bin's
-    ''' ticks on, and Mono may hang unloading the tests while timers keep firing.
+    ''' Shows the main window, closing the About box that it opens while not activated.
     ''' </summary>
     Public Function OpenMain() As frmMain
         Dim frm As New frmMain
-        Dim aBins As New List(Of Control)(frm.pnlMain.Controls.Cast(Of Control)())
-        AddHandler frm.pnlMain.ControlAdded, Sub(s, e) aBins.Add(e.Control)
-        AddHandler frm.Disposed, Sub() aBins.ForEach(Sub(c) If TypeOf c Is BallBin Then DirectCast(c, BallBin).tmrRefresh.Stop() Else DirectCast(c, BingoBallBin).tmrRefresh.Stop())
         Using New Dialogs(DialogResult.OK)
             frm.Show()
         End Using
