@@ -280,7 +280,7 @@ Public Class frmAdministration
         sInput = InputBox("Please enter a number to add:", "Add Excluded Number")
         If IsNumeric(sInput) Then
             ' This keeps CInt below from overflowing on large or very negative input. Integer.MaxValue
-            ' and Integer.MinValue themselves are rejected because the tests are strict.
+            ' and Integer.MinValue themselves are rejected because both comparisons are strict.
             If sInput < Integer.MaxValue And sInput > Integer.MinValue Then
                 ' CInt rounds, so 3.5 becomes 4, does not equal 3.5, and the entry is dropped
                 ' without a message.
