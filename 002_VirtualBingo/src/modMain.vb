@@ -107,16 +107,13 @@ Module modMain
         'exist in the registry
         '------------------------------------------------
         Dim rKey As RegistryKey
-        Dim sKey As String
-
-        sKey = cActivationKey
 
         Try
-            rKey = Registry.LocalMachine.OpenSubKey(sKey, True)
+            rKey = Registry.LocalMachine.OpenSubKey(cActivationKey, True)
             'CheckActivation may have created the key already, so a key without P1 gets the defaults too
             If rKey Is Nothing OrElse rKey.GetValue("P1") Is Nothing Then
                 If rKey IsNot Nothing Then rKey.Close()
-                rKey = Registry.LocalMachine.CreateSubKey(sKey)
+                rKey = Registry.LocalMachine.CreateSubKey(cActivationKey)
                 rKey.SetValue("P1", HashPassword("NoneSet"))
                 rKey.SetValue("P2", 1)
                 rKey.SetValue("P3", 1800)
@@ -176,15 +173,15 @@ Module modMain
     End Function
 
     Private Sub LoadExclusionList()
-        Dim iNumber As String
+        Dim sNumber As String
 
         Try
             If File.Exists(cDataPath & "Exclusions.txt") Then
                 Dim fReader As StreamReader = New StreamReader(cDataPath & "Exclusions.txt")
                 Do
-                    iNumber = fReader.ReadLine
-                    If IsNumeric(iNumber) Then
-                        aExclusionList.Add(CInt(iNumber))
+                    sNumber = fReader.ReadLine
+                    If IsNumeric(sNumber) Then
+                        aExclusionList.Add(CInt(sNumber))
                     Else
                         Exit Do
                     End If
@@ -279,36 +276,33 @@ Module modMain
         '---------------------------------------------------
 
 
-        Dim fname As RegistryKey
-        Dim fKey As String
-
-        fKey = cActivationKey
+        Dim rKey As RegistryKey
 
         Try
-            fname = Registry.LocalMachine.OpenSubKey(fKey, True)
-            fname.SetValue("P2", lMinNumber)
-            fname.SetValue("P3", lMaxNumber)
-            fname.SetValue("P4", lBallCount)
-            fname.SetValue("P5", lDrawingTime)
-            fname.SetValue("P6", lBallSize)
-            fname.SetValue("P7", lFontSize)
-            fname.SetValue("P8", bAntiAlias)
-            fname.SetValue("P9", bSound)
-            fname.SetValue("P11", iCallerBoardHeightPercent)
-            fname.SetValue("P12", lBingoDrawingTime)
-            fname.SetValue("P13", lWinningBallSize)
-            fname.SetValue("P14", lWinningFontSize)
-            fname.SetValue("P15", bConfirmNewGame)
-            fname.SetValue("P16", bRemoveDrawnNumbers)
-            fname.SetValue("P17", bPermanentExclude)
-            fname.SetValue("P18", bWinningSound)
-            fname.SetValue("P19", bSingleSound)
-            fname.SetValue("P20", bAutoDraw)
-            fname.SetValue("P21", lAutoDrawDelay)
+            rKey = Registry.LocalMachine.OpenSubKey(cActivationKey, True)
+            rKey.SetValue("P2", lMinNumber)
+            rKey.SetValue("P3", lMaxNumber)
+            rKey.SetValue("P4", lBallCount)
+            rKey.SetValue("P5", lDrawingTime)
+            rKey.SetValue("P6", lBallSize)
+            rKey.SetValue("P7", lFontSize)
+            rKey.SetValue("P8", bAntiAlias)
+            rKey.SetValue("P9", bSound)
+            rKey.SetValue("P11", iCallerBoardHeightPercent)
+            rKey.SetValue("P12", lBingoDrawingTime)
+            rKey.SetValue("P13", lWinningBallSize)
+            rKey.SetValue("P14", lWinningFontSize)
+            rKey.SetValue("P15", bConfirmNewGame)
+            rKey.SetValue("P16", bRemoveDrawnNumbers)
+            rKey.SetValue("P17", bPermanentExclude)
+            rKey.SetValue("P18", bWinningSound)
+            rKey.SetValue("P19", bSingleSound)
+            rKey.SetValue("P20", bAutoDraw)
+            rKey.SetValue("P21", lAutoDrawDelay)
         Catch ex As Exception
             MsgBox("There has been a problem saving your changes to the registry.  Please close the application, restart it, and try again.  If this fails you may need to reinstall the application.", MsgBoxStyle.Critical)
         Finally
-            If fname IsNot Nothing Then fname.Close()
+            If rKey IsNot Nothing Then rKey.Close()
         End Try
     End Sub
 
@@ -323,33 +317,30 @@ Module modMain
     End Function
 
     Public Sub ChangePassword(ByVal NewPassword As String)
-        Dim fname As RegistryKey
+        Dim rKey As RegistryKey
         sPasswordHash = HashPassword(NewPassword)
 
-        fname = Registry.LocalMachine.OpenSubKey(cActivationKey, True)
+        rKey = Registry.LocalMachine.OpenSubKey(cActivationKey, True)
 
         Try
-            fname.SetValue("P1", sPasswordHash)
+            rKey.SetValue("P1", sPasswordHash)
         Catch ex As Exception
             MsgBox("There has been a problem saving your change to the registry.  Please close the application, restart it, and try again.  If this fails you may need to reinstall the application.", MsgBoxStyle.Critical)
         Finally
-            If fname IsNot Nothing Then fname.Close()
+            If rKey IsNot Nothing Then rKey.Close()
         End Try
     End Sub
 
     Public Sub SaveGameType()
-        Dim fname As RegistryKey
-        Dim fKey As String
+        Dim rKey As RegistryKey
 
-        fKey = cActivationKey
-
-        fname = Registry.LocalMachine.OpenSubKey(fKey, True)
+        rKey = Registry.LocalMachine.OpenSubKey(cActivationKey, True)
 
         Try
-            fname.SetValue("P10", iGameType)
+            rKey.SetValue("P10", iGameType)
         Catch ex As Exception
         Finally
-            If fname IsNot Nothing Then fname.Close()
+            If rKey IsNot Nothing Then rKey.Close()
         End Try
     End Sub
 
