@@ -148,12 +148,12 @@ Public Class frmAdministration
 
     Private Function ValidateMaximumNumber() As Boolean
         Return ValidateNumericRange("Maximum Number", _
-            txtNewMaximum.Text, 1, 99999)
+            txtNewMaximum.Text, DWG_MAX_MIN, DWG_MAX_MAX)
     End Function
 
     Private Function ValidateMinimumNumber() As Boolean
         Return ValidateNumericRange("Minimum Number", _
-            txtNewMinimum.Text, 1, 99999)
+            txtNewMinimum.Text, DWG_MIN_MIN, DWG_MIN_MAX)
     End Function
 
     Private Function ValidateBallCount() As Boolean

@@ -103,7 +103,7 @@ Public Class frmMain
         ' ForceNew skips the confirmation; callers that have already asked pass True.
         If Not ForceNew And bConfirmNewGame Then
             Dim iResult As MsgBoxResult
-            iResult = MsgBox("Are you sure you want to start a new game?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Confirm New Game")
+            iResult = MsgBox(cConfirmNewGamePrompt, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Confirm New Game")
             If Not iResult = MsgBoxResult.Yes Then
                 Exit Sub
             End If
@@ -170,7 +170,7 @@ Public Class frmMain
         Else
             If bConfirmNewGame Then
                 Dim iResult As MsgBoxResult
-                iResult = MsgBox("Are you sure you want to start a new game?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Confirm New Game")
+                iResult = MsgBox(cConfirmNewGamePrompt, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Confirm New Game")
                 ' If the user declines, iGameType stays as it was.
                 If iResult = MsgBoxResult.Yes Then bChange = True
             Else
