@@ -103,13 +103,12 @@ Partial Public Class BingoBall
         lY += dy
 
         'detect colisions with the Bounds and reverse direction if necessary
-        Dim twobypi As Integer = CInt(2 * Math.PI / 4)
-        Dim oldAngle As Integer = lAngle
+        Dim quarterturn As Integer = CInt(2 * Math.PI / 4)
 
-        If lX <= lMinXTravel Then lAngle += twobypi : lX = lMinXTravel
-        If lX >= lMaxXTravel Then lAngle += twobypi : lX = lMaxXTravel
-        If lY <= lMinYTravel Then lAngle += twobypi : lY = lMinYTravel
-        If lY >= lMaxYTravel Then lAngle += twobypi : lY = lMaxYTravel
+        If lX <= lMinXTravel Then lAngle += quarterturn : lX = lMinXTravel
+        If lX >= lMaxXTravel Then lAngle += quarterturn : lX = lMaxXTravel
+        If lY <= lMinYTravel Then lAngle += quarterturn : lY = lMinYTravel
+        If lY >= lMaxYTravel Then lAngle += quarterturn : lY = lMaxYTravel
 
         'draw the ball
         DrawBall(g, False)

@@ -132,7 +132,7 @@ Public Class BingoBallBin
 
             'Indicate complete
             lWinningBallIndex = GetRandomNumber(0, aBalls.Count - 1)
-            iWinningNumber = aBalls(lWinningBallIndex).number
+            iWinningNumber = aBalls(lWinningBallIndex).Number
             ' The winner is kept here because RemoveWinningBall takes it out of aBalls, while
             ' OnPaint still draws it as long as bComplete is set.
             oWinningBall = aBalls(lWinningBallIndex)

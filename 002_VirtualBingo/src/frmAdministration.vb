@@ -235,21 +235,21 @@ Public Class frmAdministration
         'USED FOR CONFIRMING THAT MAXIMUM IS GRTR THAN THE MINIMUM
         'validates the information in the maximum and minimum
         'in the form frmAdministration.
-        Dim blnErrFlag As Boolean
+        Dim blnValid As Boolean
         Dim ErrorMessage As String
 
-        blnErrFlag = False
+        blnValid = False
         ErrorMessage = "The Maximum Number must be greater than the Minimum Number"
 
         If IsNumeric(txtNewMinimum.Text) And IsNumeric(txtNewMaximum.Text) Then
             If CLng(txtNewMaximum.Text) > CLng(txtNewMinimum.Text) Then
-                blnErrFlag = True
+                blnValid = True
             Else
                 SetMessage(ErrorMessage, True)
             End If
         End If
 
-        Return blnErrFlag
+        Return blnValid
     End Function
 
     Private Sub FillExclusionList()
