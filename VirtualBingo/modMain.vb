@@ -404,7 +404,7 @@ Module modMain
 
     Public Sub LogEntry(ByVal WinNum As String)
         Dim fname As String
-        Dim cDataPath As String = Application.StartupPath & "\Logs\"
+        Dim cLogPath As String = Application.StartupPath & "\Logs\"
         Dim sGameType As String
         Dim mFile As StreamWriter
         Dim sEntry As String
@@ -418,17 +418,17 @@ Module modMain
                 sGameType = "Bingo"
             End If
 
-            If Not Directory.Exists(cDataPath) Then
-                Directory.CreateDirectory(cDataPath)
+            If Not Directory.Exists(cLogPath) Then
+                Directory.CreateDirectory(cLogPath)
             End If
 
             sEntry = Now.ToShortDateString & " " & Now.ToLongTimeString & ", Game #: " & _
             iGameNumber & ", Type: " & sGameType & ", Sequence #: " & lDrawNumber & ", Winning #: " & WinNum
 
-            If File.Exists(cDataPath & fname) Then
-                mFile = File.AppendText(cDataPath & fname)
+            If File.Exists(cLogPath & fname) Then
+                mFile = File.AppendText(cLogPath & fname)
             Else
-                mFile = File.CreateText(cDataPath & fname)
+                mFile = File.CreateText(cLogPath & fname)
             End If
 
             mFile.WriteLine(sEntry)
